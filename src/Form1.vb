@@ -62,13 +62,13 @@ Public Class Form1
             GetTagInfo(filename)
 
             ' Remove the original file path from the filename.
-            filename = filename.Substring(filename.LastIndexOf("\") + 1)
+            filename = filename.Substring(filename.LastIndexOf(Path.DirectorySeparatorChar) + 1)
 
             ' Load the song!
             wmPlayer.URL = songs(song)
 
             ' Add the url (which has the path) and strip out the path, and put the filename in label.
-            lblCurrentFile.Text = wmPlayer.URL.Substring(wmPlayer.URL.LastIndexOf("\") + 1)
+            lblCurrentFile.Text = wmPlayer.URL.Substring(wmPlayer.URL.LastIndexOf(Path.DirectorySeparatorChar) + 1)
 
         Else
 

@@ -54,9 +54,9 @@ Public Module WMF
                 lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Track", pType)
 
                 If pType = pType.WMT_TYPE_STRING Then
-                    ' CInt throws if the stored text is not a whole number, so a track or year
-                    ' such as "3/12" stops the whole read.
-                    m.Track = CInt(BytesToString(lpAttrValue))
+                    ' Val reads the leading number, so a track such as "3/12" gives 3, and a
+                    ' missing track or year, which leaves the type of the lookup before it, gives 0.
+                    m.Track = Val(BytesToString(lpAttrValue))
                 End If
 
                 lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Title", pType)
@@ -64,10 +64,15 @@ Public Module WMF
                 If pType = pType.WMT_TYPE_STRING Then
                     m.Title = BytesToString(lpAttrValue)
                 End If
+                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Description", pType)
+
+                If pType = pType.WMT_TYPE_STRING Then
+                    m.Description = BytesToString(lpAttrValue)
+                End If
                 lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Year", pType)
 
                 If pType = pType.WMT_TYPE_STRING Then
-                    m.Year = CInt(BytesToString(lpAttrValue))
+                    m.Year = Val(BytesToString(lpAttrValue))
                 End If
 
                 lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Composer", pType)
@@ -146,6 +151,7 @@ Public Class MusicFileInfo
     Private m_Genre As String
     Private m_Track As Integer
     Private m_Title As String
+    Private m_Description As String
     Private m_TOC As String
     Private m_Composers As String
     Private m_Duration As Decimal
@@ -184,6 +190,15 @@ Public Class MusicFileInfo
         End Get
         Set(ByVal Value As String)
             m_Title = Value
+        End Set
+    End Property
+
+    Public Property Description() As String
+        Get
+            Return m_Description
+        End Get
+        Set(ByVal Value As String)
+            m_Description = Value
         End Set
     End Property
 
