@@ -87,7 +87,7 @@ Public Class FormTests
         f.cboV1Genre.Text = "Jazz"
         Answer(Nothing, DialogResult.OK)
         f.btnSaveID3v1.PerformClick()
-        Assert.Equal("", f.wmPlayer.URL.Replace(file, ""))
+        Assert.Equal(file, f.wmPlayer.URL)
         f.txtV2Title.Text = "Two"
         f.txtV2LinkTo.Text = "http://example.org/"
         Answer(Nothing, DialogResult.OK)

@@ -57,7 +57,7 @@ Public Class ID3Tests
         Assert.Equal(V1(2003), ID3.GetID3V1Info(file))
         ID3.SaveID3V1Info(file, V1(99))
         Assert.Equal(2003S, ID3.GetID3V1Info(file).Year)
-        Assert.False(ID3.GetID3V2Info(file).Title <> "")
+        Assert.NotEqual("ID3", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(file), 0, 3))
     End Sub
 
     <Fact>
@@ -69,8 +69,7 @@ Public Class ID3Tests
         ID3.SaveID3V2Info(file, V2(5))
         Assert.Equal(2004S, ID3.GetID3V2Info(file).Year)
         Assert.Equal(before, ID3.GetID3V1Info(file))
-        Dim head() As Byte = IO.File.ReadAllBytes(file)
-        Assert.Equal({AscW("I"c), AscW("D"c), AscW("3"c), 3}, {head(0), head(1), head(2), head(3)})
+        Assert.Equal("ID3" & ChrW(3), Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(file), 0, 4))
     End Sub
 
 End Class
