@@ -340,10 +340,10 @@ Public Class Form1
         ' A WMA file always has its ID3v2 fields cleared, so it always takes the ID3v1/WMA branch.
         If txtV2Title.Text <> "" Then
             'use V2 information for file rename
-            newfn = newfn.Replace("<Artist>", txtV2Artist.Text.Trim).Replace("<Album>", txtV2Album.Text.Trim).Replace("<Title>", txtV2Title.Text.Trim).Replace("<Year>", txtV2Year.Text.Trim).Replace("<Comment>", txtV2Comment.Text.Trim)
+            newfn = newfn.Replace("<Artist>", txtV2Artist.Text.Trim).Replace("<Album>", txtV2Album.Text.Trim).Replace("<Title>", txtV2Title.Text.Trim).Replace("<Year>", txtV2Year.Text.Trim).Replace("<Track>", txtV2Track.Text.Trim).Replace("<Comment>", txtV2Comment.Text.Trim)
         Else
             'No Version 2 info. Use v1 or WMA as it has same info.
-            newfn = newfn.Replace("<Artist>", txtV1Artist.Text.Trim).Replace("<Album>", txtV1Album.Text.Trim).Replace("<Title>", txtV1Title.Text.Trim).Replace("<Year>", txtV1Year.Text.Trim).Replace("<Comment>", txtV1Comment.Text.Trim)
+            newfn = newfn.Replace("<Artist>", txtV1Artist.Text.Trim).Replace("<Album>", txtV1Album.Text.Trim).Replace("<Title>", txtV1Title.Text.Trim).Replace("<Year>", txtV1Year.Text.Trim).Replace("<Track>", txtV1Track.Text.Trim).Replace("<Comment>", txtV1Comment.Text.Trim)
         End If
 
         ' The pattern holds no extension, so the old one is put back, compared in lower case.
