@@ -87,7 +87,7 @@ Public Class Form1
 
     Private Sub GetTagInfo(ByVal file As String)
 
-        If file.EndsWith(".mp3") Then
+        If file.ToLower.EndsWith(".mp3") Then
             'handle an MP3 file..
             grpV1Wma.Text = "ID3v1 Information"
             grpV2.Enabled = True
@@ -116,7 +116,7 @@ Public Class Form1
             txtV2LinkTo.Text = v2.LinkTo
             cboV2Genre.Text = v2.Genre
 
-        ElseIf file.EndsWith(".wma") Then
+        ElseIf file.ToLower.EndsWith(".wma") Then
             'handle a WMA file..
 
             'can't edit WMA tags right now.
@@ -237,6 +237,11 @@ Public Class Form1
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
 
+        If songs.Count = 0 Then Return
+
+        'stop the player, as the file may be the last one and no other song is loaded.
+        wmPlayer.URL = ""
+
         'get the current file
         Dim f As String = songs.Item(song)
 
@@ -331,6 +336,12 @@ Public Class Form1
 
         Dim newfn As String
 
+        If songs.Count = 0 Then Return
+        If fnf = "" Then
+            MsgBox("No file name format is set. Choose File > File Name Format first.", MsgBoxStyle.Information)
+            Return
+        End If
+
         Dim oldfn As String = songs.Item(song).ToString
         ' Swaps the bare file name shown in the label for the pattern, keeping the folder.
         ' Example: C:\Music\a.mp3 with the pattern [<Artist>] - [<Title>] gives
@@ -355,9 +366,16 @@ Public Class Form1
 
         'stop the player, rename the file.
         wmPlayer.URL = ""
-        ' File.Move throws if newfn already exists. The list is only changed after the move
-        ' succeeds.
-        IO.File.Move(oldfn, newfn)
+        ' File.Move throws if newfn already exists or is no valid file name, such as a tag with a
+        ' "/" or "?": the user is told, and the file keeps its name and goes back to the player.
+        ' The list is only changed after the move succeeds.
+        Try
+            IO.File.Move(oldfn, newfn)
+        Catch ex As Exception
+            MsgBox("The file can't be renamed to " & newfn & ":" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+            wmPlayer.URL = oldfn
+            Return
+        End Try
 
         songs.RemoveAt(song)
         ' The renamed path goes back at the same index, so the current position holds even though
@@ -416,6 +434,8 @@ Public Class Form1
 
     Private Sub btnSaveID3v1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveID3v1.Click
 
+        If songs.Count = 0 Then Return
+
         'stop the player so we can write the file.
         wmPlayer.URL = ""
 
@@ -440,6 +460,8 @@ Public Class Form1
     End Sub
 
     Private Sub btnSaveID3v2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveID3v2.Click
+        If songs.Count = 0 Then Return
+
         'stop the player so we can write the file.
         wmPlayer.URL = ""
 
@@ -473,6 +495,8 @@ Public Class Form1
 
     Private Sub btnMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMove.Click
 
+        If songs.Count = 0 Then Return
+
         'Set the browse for folder path
         Dim dupInfo As MPEGTrackInfo = Nothing
         Dim msgBoxText As String
@@ -489,9 +513,12 @@ Public Class Form1
             End If
         End With
 
-        ' Removes the doubled separator when SelectedPath already ends in one. Example: D:\ plus
-        ' a.mp3 gives D:\\a.mp3, which becomes D:\a.mp3.
-        Dim sDestFn As String = (DestMp3Dir & "\" & lblCurrentFile.Text).Replace("\\", "\")
+        ' Path.Combine adds a separator only where SelectedPath lacks one, so D:\ gives D:\a.mp3
+        ' and a network folder keeps its leading \\.
+        Dim sDestFn As String = Path.Combine(DestMp3Dir, lblCurrentFile.Text)
+
+        ' A file moved to its own folder stays where it is; it is not offered to replace itself.
+        If String.Compare(sDestFn, songs.Item(song).ToString, True) = 0 Then Return
 
         If File.Exists(sDestFn) Then
             'duplicate file exists in destination directory. ask to delete or not
@@ -522,8 +549,8 @@ Public Class Form1
             End If
         End If
 
-        'now, move the file to the dest directory.
-
+        'now, stop the player and move the file to the dest directory.
+        wmPlayer.URL = ""
         IO.File.Move(songs.Item(song).ToString, sDestFn)
 
         'now, remove the file from the file list

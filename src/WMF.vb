@@ -13,89 +13,94 @@ Public Module WMF
         Dim nHResult As Integer
 
         Dim hr As UInt32 = WMFSDKWrapper.WMFSDKFunctions.WMCreateEditor(piWMMetadataEditor)
-        nHResult = Convert.ToInt32(hr)
+        nHResult = BitConverter.ToInt32(BitConverter.GetBytes(hr), 0)
         ' pType is passed ByRef to every lookup below, so each type check reads whatever the
         ' latest lookup left in it.
         Dim pType As WMFSDKWrapper.WMT_ATTR_DATATYPE = Nothing
         If nHResult = 0 Then
 
             hr = piWMMetadataEditor.Open(filename)
-            nHResult = Convert.ToInt32(hr)
+            nHResult = BitConverter.ToInt32(BitConverter.GetBytes(hr), 0)
 
             If nHResult = 0 Then
-                piWMHeaderInfo3 = piWMMetadataEditor
-                Dim lpAttrValue() As Byte
+                Try
+                    piWMHeaderInfo3 = piWMMetadataEditor
+                    Dim lpAttrValue() As Byte
 
-                ' Read bitrate
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "bitrate", pType)
+                    ' Read bitrate
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "bitrate", pType)
 
-                ' Assume bitrate is DWORD.
-                If pType = pType.WMT_TYPE_DWORD Then
-                    ' A DWORD is four bytes, so only the first four bytes of the buffer are read
-                    ' and then widened to Long.
-                    m.Bitrate = Convert.ToInt64(BitConverter.ToUInt32(lpAttrValue, 0))
-                End If
-
-
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/AlbumTitle", pType)
-
-                If pType = pType.WMT_TYPE_STRING Then
-                    m.AlbumTitle = BytesToString(lpAttrValue)
-                End If
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Genre", pType)
-
-                If pType = pType.WMT_TYPE_STRING Then
-                    m.Genre = BytesToString(lpAttrValue)
-                End If
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Author", pType)
-                If pType = pType.WMT_TYPE_STRING Then
-                    m.Authors = BytesToString(lpAttrValue)
-                End If
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Track", pType)
-
-                If pType = pType.WMT_TYPE_STRING Then
-                    ' Val reads the leading number, so a track such as "3/12" gives 3, and a
-                    ' missing track or year, which leaves the type of the lookup before it, gives 0.
-                    m.Track = Val(BytesToString(lpAttrValue))
-                End If
-
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Title", pType)
-
-                If pType = pType.WMT_TYPE_STRING Then
-                    m.Title = BytesToString(lpAttrValue)
-                End If
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Description", pType)
-
-                If pType = pType.WMT_TYPE_STRING Then
-                    m.Description = BytesToString(lpAttrValue)
-                End If
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Year", pType)
-
-                If pType = pType.WMT_TYPE_STRING Then
-                    m.Year = Val(BytesToString(lpAttrValue))
-                End If
-
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Composer", pType)
-
-                If pType = pType.WMT_TYPE_STRING Then
-                    m.Composers = BytesToString(lpAttrValue)
-                End If
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Duration", pType)
-
-                If pType = pType.WMT_TYPE_QWORD Then
-                    ' Duration is a QWORD in 100-nanosecond units and is kept unconverted;
-                    ' 30000000 means 3 seconds.
-                    m.Duration = Convert.ToDecimal(BitConverter.ToUInt64(lpAttrValue, 0))
-                End If
+                    ' Assume bitrate is DWORD.
+                    If pType = pType.WMT_TYPE_DWORD Then
+                        ' A DWORD is four bytes, so only the first four bytes of the buffer are read
+                        ' and then widened to Long.
+                        m.Bitrate = Convert.ToInt64(BitConverter.ToUInt32(lpAttrValue, 0))
+                    End If
 
 
-                lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/MCDI", pType)
-                If pType = pType.WMT_TYPE_BINARY Then
-                    ' BitConverter.ToString gives dash-separated hex pairs, so bytes 1 and 171
-                    ' become "01-AB".
-                    m.TOC = BitConverter.ToString(lpAttrValue, 0)
-                End If
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/AlbumTitle", pType)
 
+                    If pType = pType.WMT_TYPE_STRING Then
+                        m.AlbumTitle = BytesToString(lpAttrValue)
+                    End If
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Genre", pType)
+
+                    If pType = pType.WMT_TYPE_STRING Then
+                        m.Genre = BytesToString(lpAttrValue)
+                    End If
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Author", pType)
+                    If pType = pType.WMT_TYPE_STRING Then
+                        m.Authors = BytesToString(lpAttrValue)
+                    End If
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Track", pType)
+
+                    If pType = pType.WMT_TYPE_STRING Then
+                        ' Val reads the leading number, so a track such as "3/12" gives 3, and a
+                        ' missing track or year, which leaves the type of the lookup before it, gives 0.
+                        m.Track = Val(BytesToString(lpAttrValue))
+                    End If
+
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Title", pType)
+
+                    If pType = pType.WMT_TYPE_STRING Then
+                        m.Title = BytesToString(lpAttrValue)
+                    End If
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Description", pType)
+
+                    If pType = pType.WMT_TYPE_STRING Then
+                        m.Description = BytesToString(lpAttrValue)
+                    End If
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Year", pType)
+
+                    If pType = pType.WMT_TYPE_STRING Then
+                        m.Year = Val(BytesToString(lpAttrValue))
+                    End If
+
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Composer", pType)
+
+                    If pType = pType.WMT_TYPE_STRING Then
+                        m.Composers = BytesToString(lpAttrValue)
+                    End If
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Duration", pType)
+
+                    If pType = pType.WMT_TYPE_QWORD Then
+                        ' Duration is a QWORD in 100-nanosecond units and is kept unconverted;
+                        ' 30000000 means 3 seconds.
+                        m.Duration = Convert.ToDecimal(BitConverter.ToUInt64(lpAttrValue, 0))
+                    End If
+
+
+                    lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/MCDI", pType)
+                    If pType = pType.WMT_TYPE_BINARY Then
+                        ' BitConverter.ToString gives dash-separated hex pairs, so bytes 1 and 171
+                        ' become "01-AB".
+                        m.TOC = BitConverter.ToString(lpAttrValue, 0)
+                    End If
+
+                Finally
+                    ' Closing the editor lets go of the file, also when a read fails.
+                    piWMMetadataEditor.Close()
+                End Try
             End If
         End If
 
@@ -106,9 +111,8 @@ Public Module WMF
     ' String attributes are stored as null-terminated UTF-16 text.
     Private Function BytesToString(ByVal value() As Byte) As String
         If value Is Nothing Then Return ""
-        ' The buffer has one spare byte, so an odd length loses its last byte to keep whole UTF-16
-        ' units, and TrimEnd strips the terminator. Example: 7 bytes decode as 6, three
-        ' characters.
+        ' An odd length loses its last byte to keep whole UTF-16 units, and TrimEnd strips the
+        ' terminator. Example: 7 bytes decode as 6, three characters.
         Return Text.Encoding.Unicode.GetString(value, 0, value.Length - (value.Length Mod 2)).TrimEnd(ChrW(0))
     End Function
 
@@ -120,16 +124,15 @@ Public Module WMF
 
         ' The first call passes no buffer, so only the value's length comes back in pnValueLen.
         hr = headerInfo.GetAttributeByName(pwStreamNum, name, pType, Nothing, pnValueLen)
-        Dim nHResult As Integer = Convert.ToInt32(hr)
+        Dim nHResult As Integer = BitConverter.ToInt32(BitConverter.GetBytes(hr), 0)
         If nHResult = 0 Then
 
             cValue = Convert.ToInt32(pnValueLen)
 
-            ' VB array bounds are inclusive, so this holds cValue + 1 bytes and the extra byte
-            ' stays zero.
-            Dim pValue(cValue) As Byte
+            ' VB array bounds are inclusive, so the upper bound cValue - 1 holds exactly cValue bytes.
+            Dim pValue(cValue - 1) As Byte
             hr = headerInfo.GetAttributeByName(pwStreamNum, name, pType, pValue, pnValueLen)
-            nHResult = Convert.ToInt32(hr)
+            nHResult = BitConverter.ToInt32(BitConverter.GetBytes(hr), 0)
             If nHResult = 0 Then
                 Return pValue
             End If

@@ -15,6 +15,7 @@ Namespace WMFSDKWrapper
 
     Public Interface IWMMetadataEditor
         Function Open(ByVal pwszFilename As String) As UInteger
+        Function Close() As UInteger
     End Interface
 
     Public Interface IWMHeaderInfo3
@@ -35,9 +36,10 @@ Namespace WMFSDKWrapper
     Friend Class MetadataEditor
         Implements IWMMetadataEditor, IWMHeaderInfo3
 
-        ' Win32 error codes: each fits in an Int32, as WMF.vb passes every code through Convert.ToInt32.
-        Private Const ERROR_FILE_NOT_FOUND As UInteger = 2
-        Private Const ERROR_NOT_FOUND As UInteger = 1168
+        ' Failure HRESULTs, with the high bit set as the SDK gives them: the Win32 "file not found"
+        ' and the SDK's "attribute not found".
+        Private Const E_FILE_NOT_FOUND As UInteger = &H80070002UI
+        Private Const ASF_E_NOTFOUND As UInteger = &HC00D07F0UI
 
         ' The SDK's type of each TagLib.Asf.DataType, in that enumeration's order.
         Private Shared ReadOnly DataTypes() As WMT_ATTR_DATATYPE = {WMT_ATTR_DATATYPE.WMT_TYPE_STRING,
@@ -47,15 +49,21 @@ Namespace WMFSDKWrapper
         Private m_File As TagLib.File
 
         Public Function Open(ByVal pwszFilename As String) As UInteger Implements IWMMetadataEditor.Open
-            If Not IO.File.Exists(pwszFilename) Then Return ERROR_FILE_NOT_FOUND
+            If Not IO.File.Exists(pwszFilename) Then Return E_FILE_NOT_FOUND
             m_File = TagLib.File.Create(pwszFilename)
+            Return 0
+        End Function
+
+        Public Function Close() As UInteger Implements IWMMetadataEditor.Close
+            m_File.Dispose()
+            m_File = Nothing
             Return 0
         End Function
 
         Public Function GetAttributeByName(ByVal wStreamNum As UShort, ByVal pszName As String, ByRef pType As WMT_ATTR_DATATYPE, ByVal pValue() As Byte, ByRef pcbLength As UShort) As UInteger Implements IWMHeaderInfo3.GetAttributeByName
             Dim type As WMT_ATTR_DATATYPE
             Dim value() As Byte = Find(pszName, type)
-            If value Is Nothing Then Return ERROR_NOT_FOUND
+            If value Is Nothing Then Return ASF_E_NOTFOUND
             pType = type
             pcbLength = CUShort(value.Length)
             If pValue IsNot Nothing Then Array.Copy(value, pValue, Math.Min(value.Length, pValue.Length))

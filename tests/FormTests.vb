@@ -63,6 +63,8 @@ Public Class FormTests
         Make(folder, "b.wma", "-c:a wmav2 -metadata title=WT -metadata author=WA -metadata album=WAl -metadata comment=WD -metadata WM/Track=4 -metadata WM/Year=2001")
         Dim f As Form1 = ShowForm(folder)
         Choose(f, folder)
+        ' Windows lists C.MP3 for *.mp3, where Mono here does not, so it goes into the list directly.
+        DirectCast(Field(f, "songs").GetValue(f), ArrayList).Add(Mp3(folder, "C.MP3", "-f mp3 -metadata title=Up"))
         Assert.Equal({"T", "A", "1999", "3", "Rock"}, {f.txtV1Title.Text, f.txtV1Artist.Text, f.txtV1Year.Text, f.txtV1Track.Text, f.cboV1Genre.Text})
         Assert.Equal({"T", "A", "1999", "3", "Rock", "E"}, {f.txtV2Title.Text, f.txtV2Artist.Text, f.txtV2Year.Text, f.txtV2Track.Text, f.cboV2Genre.Text, f.txtV2Encoder.Text})
         f.btnNext.PerformClick()
@@ -73,6 +75,7 @@ Public Class FormTests
         f.btnNext.PerformClick()
         Assert.Equal("ID3v1 Information", f.grpV1Wma.Text)
         Assert.True(f.grpV2.Enabled)
+        Assert.Equal({"Up", "Up"}, {f.txtV1Title.Text, f.txtV2Title.Text})
         f.Close()
     End Sub
 
@@ -129,13 +132,24 @@ Public Class FormTests
     <Fact>
     Sub RenameTakesTheV2FieldsElseTheV1OrWmaFields()
         Dim folder As String = NewFolder()
-        File.WriteAllText(Path.Combine(folder, "fnf.cfg"), "<Track>. <Artist> - <Title> (<Year>)")
-        Mp3(folder, "a.mp3", "-metadata title=T -metadata artist=A -metadata date=1999 -metadata track=3")
+        Dim a As String = Mp3(folder, "a.mp3", "-metadata title=T -metadata artist=A -metadata date=1999 -metadata track=3")
         Make(folder, "b.wma", "-c:a wmav2 -metadata title=WT -metadata author=WA -metadata WM/Year=2001 -metadata WM/Track=4")
         Make(folder, "c.mp3", "-c:a libmp3lame -id3v2_version 0")
         ID3.SaveID3V1Info(Path.Combine(folder, "c.mp3"), New ID3V1 With {.Title = "V1", .Artist = "B", .Year = 1980, .Album = "", .Comment = "", .Genre = "", .Track = 7})
         Dim f As Form1 = ShowForm(folder)
         Choose(f, folder)
+
+        ' Without a pattern, or where the name can't be a file's, the user is told and the file keeps its name.
+        Answer(Nothing, DialogResult.OK)
+        f.btnRename.PerformClick()
+        AnswerInput(f, "<Track>. <Artist> - <Title> (<Year>)", DialogResult.OK)
+        f.txtV2Title.Text = "AC/DC"
+        Answer(Nothing, DialogResult.OK)
+        f.btnRename.PerformClick()
+        Assert.Equal({"a.mp3", a}, {f.lblCurrentFile.Text, f.wmPlayer.URL})
+        Assert.True(File.Exists(a))
+
+        f.txtV2Title.Text = "T"
         f.txtV2Artist.Text = "Edited"
         f.txtV2Track.Text = "12"
         f.btnRename.PerformClick()
@@ -171,11 +185,26 @@ Public Class FormTests
         Assert.Equal({"Total Files: 1", "b.mp3"}, {f.lblTotalFiles.Text, f.lblCurrentFile.Text})
         Assert.Equal("New", ID3.GetID3V2Info(Path.Combine(dest, "a.mp3")).Title)
         Assert.False(File.Exists(Path.Combine(folder, "a.mp3")))
+
+        ' A move to the file's own folder leaves it there, with no question.
+        Field(f, "DestMp3Dir").SetValue(f, folder)
+        Dim question As Timer = Answer(Nothing, DialogResult.OK, DialogResult.Yes)
+        f.btnMove.PerformClick()
+        question.Stop()
+        Assert.Equal({"Total Files: 1", "b.mp3"}, {f.lblTotalFiles.Text, f.lblCurrentFile.Text})
+        Assert.True(File.Exists(Path.Combine(folder, "b.mp3")))
+
+        ' The player lets go of the last file moved.
+        Field(f, "DestMp3Dir").SetValue(f, dest)
+        Answer(Nothing, DialogResult.OK, DialogResult.OK)
+        f.btnMove.PerformClick()
+        Assert.Equal({"Total Files: 0", ""}, {f.lblTotalFiles.Text, f.wmPlayer.URL})
+        Assert.True(File.Exists(Path.Combine(dest, "b.mp3")))
         f.Close()
     End Sub
 
     <Fact>
-    Sub DeleteRemovesTheFileFromListAndDisk()
+    Sub DeleteRemovesTheFileFromListAndDiskAndAnEmptyListIgnoresTheButtons()
         Dim folder As String = NewFolder()
         Dim a As String = Mp3(folder, "a.mp3")
         Mp3(folder, "b.mp3")
@@ -188,6 +217,14 @@ Public Class FormTests
             Threading.Thread.Sleep(100)
         Next
         Assert.False(File.Exists(a))
+
+        ' The player lets go of the last file, and with none left the buttons do nothing.
+        Answer(Nothing, DialogResult.OK)
+        f.btnDelete.PerformClick()
+        Assert.Equal({"Total Files: 0", ""}, {f.lblTotalFiles.Text, f.wmPlayer.URL})
+        For Each b As Button In {f.btnDelete, f.btnRename, f.btnSaveID3v1, f.btnSaveID3v2, f.btnMove}
+            b.PerformClick()
+        Next
         f.Close()
     End Sub
 

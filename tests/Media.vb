@@ -41,9 +41,9 @@ Module Media
 
     ''' <summary>
     ''' The next modal dialogs are answered in turn with the replies; typed, where given, goes
-    ''' into the text box of the first one.
+    ''' into the text box of the first one. The timer is given back, to stop unused replies.
     ''' </summary>
-    Sub Answer(ByVal typed As String, ByVal ParamArray replies() As DialogResult)
+    Function Answer(ByVal typed As String, ByVal ParamArray replies() As DialogResult) As Timer
         Dim answered As New List(Of Form)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
@@ -61,7 +61,8 @@ Module Media
                                Next
                            End Sub
         t.Start()
-    End Sub
+        Return t
+    End Function
 
     ''' <summary>Answers File > File Name Format with the text typed.</summary>
     Sub AnswerInput(ByVal f As Form1, ByVal typed As String, ByVal reply As DialogResult)
