@@ -207,7 +207,7 @@ Public Class Form1
         Application.Exit()
     End Sub
 
-    Private Sub btnSkip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
+    Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         'load a new song
         song += 1
         ' With an empty list, this sets song to 0 and LoadSong shows the no-files message.
