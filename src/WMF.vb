@@ -10,19 +10,16 @@ Public Module WMF
 
         Dim piWMMetadataEditor As WMFSDKWrapper.IWMMetadataEditor
         Dim piWMHeaderInfo3 As WMFSDKWrapper.IWMHeaderInfo3
-        Dim nHResult As Integer
 
         Dim hr As UInt32 = WMFSDKWrapper.WMFSDKFunctions.WMCreateEditor(piWMMetadataEditor)
-        nHResult = BitConverter.ToInt32(BitConverter.GetBytes(hr), 0)
         ' pType is passed ByRef to every lookup below, so each type check reads whatever the
         ' latest lookup left in it.
         Dim pType As WMFSDKWrapper.WMT_ATTR_DATATYPE = Nothing
-        If nHResult = 0 Then
+        If hr = 0 Then
 
             hr = piWMMetadataEditor.Open(filename)
-            nHResult = BitConverter.ToInt32(BitConverter.GetBytes(hr), 0)
 
-            If nHResult = 0 Then
+            If hr = 0 Then
                 Try
                     piWMHeaderInfo3 = piWMMetadataEditor
                     Dim lpAttrValue() As Byte
@@ -34,7 +31,7 @@ Public Module WMF
                     If pType = pType.WMT_TYPE_DWORD Then
                         ' A DWORD is four bytes, so only the first four bytes of the buffer are read
                         ' and then widened to Long.
-                        m.Bitrate = Convert.ToInt64(BitConverter.ToUInt32(lpAttrValue, 0))
+                        m.Bitrate = BitConverter.ToUInt32(lpAttrValue, 0)
                     End If
 
 
@@ -86,7 +83,7 @@ Public Module WMF
                     If pType = pType.WMT_TYPE_QWORD Then
                         ' Duration is a QWORD in 100-nanosecond units and is kept unconverted;
                         ' 30000000 means 3 seconds.
-                        m.Duration = Convert.ToDecimal(BitConverter.ToUInt64(lpAttrValue, 0))
+                        m.Duration = BitConverter.ToUInt64(lpAttrValue, 0)
                     End If
 
 
@@ -119,21 +116,19 @@ Public Module WMF
     Public Function GetAttributeByName(ByVal headerInfo As WMFSDKWrapper.IWMHeaderInfo3, ByVal name As String, ByRef pType As WMFSDKWrapper.WMT_ATTR_DATATYPE) As Byte()
         Dim hr As UInt32
         Dim cValue As Integer
-        Dim pwStreamNum As UShort = Convert.ToUInt16(0) ' Specify a stream number (value 0 specifies a file-level attribute).
+        Dim pwStreamNum As UShort = 0 ' Specify a stream number (value 0 specifies a file-level attribute).
         Dim pnValueLen As UShort
 
         ' The first call passes no buffer, so only the value's length comes back in pnValueLen.
         hr = headerInfo.GetAttributeByName(pwStreamNum, name, pType, Nothing, pnValueLen)
-        Dim nHResult As Integer = BitConverter.ToInt32(BitConverter.GetBytes(hr), 0)
-        If nHResult = 0 Then
+        If hr = 0 Then
 
-            cValue = Convert.ToInt32(pnValueLen)
+            cValue = pnValueLen
 
             ' VB array bounds are inclusive, so the upper bound cValue - 1 holds exactly cValue bytes.
             Dim pValue(cValue - 1) As Byte
             hr = headerInfo.GetAttributeByName(pwStreamNum, name, pType, pValue, pnValueLen)
-            nHResult = BitConverter.ToInt32(BitConverter.GetBytes(hr), 0)
-            If nHResult = 0 Then
+            If hr = 0 Then
                 Return pValue
             End If
         End If
