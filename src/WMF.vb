@@ -28,7 +28,7 @@ Public Module WMF
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "bitrate", pType)
 
                     ' Assume bitrate is DWORD.
-                    If pType = pType.WMT_TYPE_DWORD Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_DWORD Then
                         ' A DWORD is four bytes, so only the first four bytes of the buffer are read
                         ' and then widened to Long.
                         m.Bitrate = BitConverter.ToUInt32(lpAttrValue, 0)
@@ -37,21 +37,21 @@ Public Module WMF
 
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/AlbumTitle", pType)
 
-                    If pType = pType.WMT_TYPE_STRING Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_STRING Then
                         m.AlbumTitle = BytesToString(lpAttrValue)
                     End If
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Genre", pType)
 
-                    If pType = pType.WMT_TYPE_STRING Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_STRING Then
                         m.Genre = BytesToString(lpAttrValue)
                     End If
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Author", pType)
-                    If pType = pType.WMT_TYPE_STRING Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_STRING Then
                         m.Authors = BytesToString(lpAttrValue)
                     End If
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Track", pType)
 
-                    If pType = pType.WMT_TYPE_STRING Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_STRING Then
                         ' Val reads the leading number, so a track such as "3/12" gives 3, and a
                         ' missing track or year, which leaves the type of the lookup before it, gives 0.
                         m.Track = Val(BytesToString(lpAttrValue))
@@ -59,28 +59,28 @@ Public Module WMF
 
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Title", pType)
 
-                    If pType = pType.WMT_TYPE_STRING Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_STRING Then
                         m.Title = BytesToString(lpAttrValue)
                     End If
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Description", pType)
 
-                    If pType = pType.WMT_TYPE_STRING Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_STRING Then
                         m.Description = BytesToString(lpAttrValue)
                     End If
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Year", pType)
 
-                    If pType = pType.WMT_TYPE_STRING Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_STRING Then
                         m.Year = Val(BytesToString(lpAttrValue))
                     End If
 
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/Composer", pType)
 
-                    If pType = pType.WMT_TYPE_STRING Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_STRING Then
                         m.Composers = BytesToString(lpAttrValue)
                     End If
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "Duration", pType)
 
-                    If pType = pType.WMT_TYPE_QWORD Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_QWORD Then
                         ' Duration is a QWORD in 100-nanosecond units and is kept unconverted;
                         ' 30000000 means 3 seconds.
                         m.Duration = BitConverter.ToUInt64(lpAttrValue, 0)
@@ -88,7 +88,7 @@ Public Module WMF
 
 
                     lpAttrValue = GetAttributeByName(piWMHeaderInfo3, "WM/MCDI", pType)
-                    If pType = pType.WMT_TYPE_BINARY Then
+                    If pType = WMFSDKWrapper.WMT_ATTR_DATATYPE.WMT_TYPE_BINARY Then
                         ' BitConverter.ToString gives dash-separated hex pairs, so bytes 1 and 171
                         ' become "01-AB".
                         m.TOC = BitConverter.ToString(lpAttrValue, 0)
